@@ -49,7 +49,7 @@ start() {
   echo $! >build/fastcgi.pid
   nginx -p "$ROOT/build/nginx/" -c "$ROOT/host/nginx.conf"
   for _ in $(seq 60); do
-    curl -s -o /dev/null http://127.0.0.1:8080/Login.aspx && break
+    curl -sf -o /dev/null http://127.0.0.1:8080/Login.aspx && break
     sleep 1
   done
   echo "Sign in at http://127.0.0.1:8080/Login.aspx"
