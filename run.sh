@@ -21,7 +21,7 @@ build() {
   dotnet build stubs/Stubs.vbproj -c Release -o build/bin/stubs
   rm -rf "$SITE" && mkdir -p "$SITE/bin"
   cp build/bin/app/*.dll build/bin/stubs/Stubs.dll "$SITE/bin/"
-  cp src/web.config "$SITE/"
+  cp -r src/web.config src/img "$SITE/"
 }
 
 database() {

@@ -304,7 +304,7 @@ Public Class DocMedFavourites
                     End If
                     MedicineDto.FrequencyCode = DirectCast(.Rows(i).FindControl("hidFrequencyCode"), HtmlInputHidden).Value
                     MedicineDto.DoctorCode = hidDoctor.Value
-                    MedicineDto.Remarks = DirectCast(.Rows(i).FindControl("txtRemarks"), HtmlInputText).Value.Replace("'", "''")
+                    MedicineDto.Remarks = DirectCast(.Rows(i).FindControl("txtRemarks"), HtmlInputText).Value
                     MedicineDto.Period = IIf(Val(DirectCast(.Rows(i).FindControl("txtPeriod"), HtmlInputText).Value) = 0, "", Val(DirectCast(.Rows(i).FindControl("txtPeriod"), HtmlInputText).Value))
                     MedicineDto.Dosage = DirectCast(.Rows(i).FindControl("txtDosage"), HtmlInputText).Value
                     MedicineDto.ConsultType = rbtnlConsultType.SelectedValue

@@ -10,7 +10,12 @@ INSERT INTO medicine VALUES
     ('M007', 'Ranitidine 150mg Tablet', 'TAB', 'ANTAC'), ('M008', 'Paracetamol Syrup 120mg/5ml', 'SYR', 'ANALG'),
     ('M009', 'Amoxicillin Syrup 125mg/5ml', 'SYR', 'ANTIB'), ('M010', 'Antacid Gel Syrup', 'SYR', 'ANTAC'),
     ('M011', 'Ceftriaxone 1g Injection', 'INJ', 'ANTIB'), ('M012', 'Diclofenac 75mg Injection', 'INJ', 'ANALG'),
-    ('M013', 'Pantoprazole 40mg Injection', 'INJ', 'ANTAC'), ('M014', 'Gentamicin 80mg Injection', 'INJ', 'ANTIB');
+    ('M013', 'Pantoprazole 40mg Injection', 'INJ', 'ANTAC'), ('M014', 'Gentamicin 80mg Injection', 'INJ', 'ANTIB'),
+    ('M015', 'Aceclofenac 100mg Tablet', 'TAB', 'ANALG'), ('M016', 'Cefixime 200mg Tablet', 'TAB', 'ANTIB'),
+    ('M017', 'Omeprazole 20mg Capsule', 'TAB', 'ANTAC'), ('M018', 'Tramadol 50mg Capsule', 'TAB', 'ANALG'),
+    ('M019', 'Ciprofloxacin 500mg Tablet', 'TAB', 'ANTIB'), ('M020', 'Ibuprofen Syrup 100mg/5ml', 'SYR', 'ANALG'),
+    ('M021', 'Cefixime Syrup 50mg/5ml', 'SYR', 'ANTIB'), ('M022', 'Sucralfate Syrup', 'SYR', 'ANTAC'),
+    ('M023', 'Paracetamol 1g Injection', 'INJ', 'ANALG'), ('M024', 'Ranitidine 50mg Injection', 'INJ', 'ANTAC');
 INSERT INTO external_medicine VALUES (101, 'Herbal Cough Syrup'), (102, 'Vitamin D3 Sachet'), (103, 'Calcium Tablet'), (104, 'Zinc Syrup');
 INSERT INTO uom VALUES ('TAB', 'Tablet'), ('ML', 'ml'), ('CAP', 'Capsule'), ('VIAL', 'Vial');
 INSERT INTO frequency VALUES ('OD', 'Once daily'), ('BD', 'Twice daily'), ('TDS', 'Thrice daily'), ('SOS', 'When needed');
