@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
-# ./run.sh start   build, then start the data base (schema and sample data when new), the site and its host
-# ./run.sh test    install what is missing, start as above, then run the tests
+# ./run.sh start   install what is missing, build, then start the data base (schema and sample data when new), the site and its host
+# ./run.sh test    start as above, then run the tests
 # ./run.sh stop    stop the site and its host
 set -euo pipefail
 cd "$(dirname "$0")"
@@ -41,6 +41,7 @@ stop() {
 }
 
 start() {
+  install
   build
   database
   stop
@@ -58,6 +59,6 @@ start() {
 case "${1:-}" in
   start) start ;;
   stop) stop ;;
-  test) install; start; dotnet test tests/App.Tests.vbproj ;;
+  test) start; dotnet test tests/App.Tests.vbproj ;;
   *) echo "usage: $0 start|test|stop" >&2; exit 2 ;;
 esac
