@@ -27,7 +27,9 @@ build() {
 database() {
   pg_ctlcluster 15 main status >/dev/null 2>&1 || pg_ctlcluster 15 main start -o "-c listen_addresses=127.0.0.1"
   if [ -z "$(su postgres -c "psql -tAc \"SELECT 1 FROM pg_database WHERE datname = 'medfav'\"")" ]; then
-    su postgres -c "psql -q -c \"CREATE ROLE medfav LOGIN PASSWORD 'medfav'\" -c 'CREATE DATABASE medfav OWNER medfav'"
+    [ -n "$(su postgres -c "psql -tAc \"SELECT 1 FROM pg_roles WHERE rolname = 'medfav'\"")" ] ||
+      su postgres -c "psql -q -c \"CREATE ROLE medfav LOGIN PASSWORD 'medfav'\""
+    su postgres -c "psql -q -c 'CREATE DATABASE medfav OWNER medfav'"
     for f in schema sample-data; do
       PGPASSWORD=medfav psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U medfav -d medfav -f "src/Database/$f.sql"
     done
