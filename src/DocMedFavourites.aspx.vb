@@ -418,7 +418,7 @@ Public Class DocMedFavourites
         Dim objBLLMed As New Cylaza.Mediware.CAS.Domain.MedicineBLL
         Dim objGenFun As New GenFunction
         Dim fromdate As DateTime
-        Dim todate As DateTime
+        Dim todate As DateTime = DateTime.Today
         If hidDoctor.Value = "" Or txtDoctor.Value.Trim = "" Then
             RunScript("ShowError('Warning','Please select a valid doctor');")
             RunScript("DrawDatePicker();", True)
@@ -493,6 +493,7 @@ Public Class DocMedFavourites
             Dim medFavDto = New MedicineDto
             medFavDto.DoctorCode = hidDoctor.Value
             medFavDto.UserCode = Session("UserCode")
+            medFavDto.ToDate = DateTime.Today
             If fdate.Value.Trim.Length > 0 Then
                 objGenFun.ConvertToDate(fdate.Value, medFavDto.FromDate)
             End If
@@ -557,7 +558,7 @@ Public Class DocMedFavourites
         Dim objGenFun As New GenFunction
         Dim objBLLMed As New Cylaza.Mediware.CAS.Domain.MedicineBLL
         Dim fromdate As DateTime
-        Dim todate As DateTime
+        Dim todate As DateTime = DateTime.Today
         Dim clinic As String = ""
         Dim strUserCode As String = ""
         Dim chk As Boolean = False

@@ -58,6 +58,9 @@ Public Class BillTests
         Assert.Equal("0", page.Text("lblmedifavcount"))
         Assert.Equal("M001,M002,M011", Favourites("O"))
         Assert.Equal("M011", Favourites("I"))
+
+        page.Click("BtnFavorite", "fdate=21/01/2026", "tdate=", "cbox=false")
+        Assert.Equal("M009", Favourites("O"))
     End Sub
 
     <Fact>
