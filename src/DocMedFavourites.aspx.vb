@@ -289,8 +289,8 @@ Public Class DocMedFavourites
             Dim chk As HtmlInputCheckBox
             Dim objBLLMed As New Cylaza.Mediware.CAS.Domain.MedicineBLL
             Dim i As Integer
-            Dim ddlFrequency As DropDownList
-            Dim cmbFrequency As DropDownList
+            Dim cmbUOM As DropDownList
+            Dim cmbPeriodType As DropDownList
             With grdMedicine
                 For i = 0 To grdMedicine.Rows.Count - 1
                     MedicineDto = New MedicineDto
@@ -308,21 +308,21 @@ Public Class DocMedFavourites
                     MedicineDto.Period = IIf(Val(DirectCast(.Rows(i).FindControl("txtPeriod"), HtmlInputText).Value) = 0, "", Val(DirectCast(.Rows(i).FindControl("txtPeriod"), HtmlInputText).Value))
                     MedicineDto.Dosage = DirectCast(.Rows(i).FindControl("txtDosage"), HtmlInputText).Value
                     MedicineDto.ConsultType = rbtnlConsultType.SelectedValue
-                    ddlFrequency = DirectCast(.Rows(i).FindControl("cmbUOM"), DropDownList)
-                    If ddlFrequency.SelectedItem.Value <> "0" Then
-                        MedicineDto.UnCode = ddlFrequency.SelectedItem.Value
-                        MedicineDto.DefaultUOMCode = ddlFrequency.SelectedItem.Value
+                    cmbUOM = DirectCast(.Rows(i).FindControl("cmbUOM"), DropDownList)
+                    If cmbUOM.SelectedItem.Value <> "0" Then
+                        MedicineDto.UnCode = cmbUOM.SelectedItem.Value
+                        MedicineDto.DefaultUOMCode = cmbUOM.SelectedItem.Value
                     End If
-                    cmbFrequency = DirectCast(.Rows(i).FindControl("cmbPeriodType"), DropDownList)
-                    If cmbFrequency.SelectedItem.Value <> "0" Then
+                    cmbPeriodType = DirectCast(.Rows(i).FindControl("cmbPeriodType"), DropDownList)
+                    If cmbPeriodType.SelectedItem.Value <> "0" Then
                         If MedicineDto.Period <> String.Empty Then
-                            MedicineDto.PeriodType = cmbFrequency.SelectedItem.Value
+                            MedicineDto.PeriodType = cmbPeriodType.SelectedItem.Value
                         Else
                             MedicineDto.PeriodType = ""
                         End If
                     ElseIf chk.Checked Then
                         If Val(MedicineDto.Period) > 0 Then
-                            cmbFrequency.Focus()
+                            cmbPeriodType.Focus()
                             RunScript("ShowError('Warning','Select Period Type.')")
                             Return False
                         End If
