@@ -294,7 +294,6 @@ Public Class DocMedFavourites
             With grdMedicine
                 For i = 0 To grdMedicine.Rows.Count - 1
                     MedicineDto = New MedicineDto
-                    chk = New HtmlInputCheckBox
                     chk = DirectCast(.Rows(i).FindControl("chkMark"), HtmlInputCheckBox)
                     MedicineDto.Favourites = chk.Checked
                     If chkExtMed.Checked = True Then
@@ -515,7 +514,6 @@ Public Class DocMedFavourites
     End Function
 
     Protected Sub btnbillmapping_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnbillmapping.ServerClick
-        Dim objGenFun As New GenFunction
         lblmedifavcount.InnerText = "0"
         lblopcount.InnerText = "0"
         lblipcount.InnerText = "0"
@@ -536,7 +534,6 @@ Public Class DocMedFavourites
     Private Sub LoadHospital()
         Dim objSysControl As New Cylaza.Mediware.CAS.Domain.HospitalBLL
         Dim dtHospital As New DataTable
-        Dim BillTranNo As String = ""
         Try
             dtHospital = objSysControl.GetMultiHospital(Session("UserCode"))
             If dtHospital.Rows.Count > 0 Then
