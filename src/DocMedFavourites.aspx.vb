@@ -532,10 +532,10 @@ Public Class DocMedFavourites
     End Sub
 
     Private Sub LoadHospital()
-        Dim objSysControl As New Cylaza.Mediware.CAS.Domain.HospitalBLL
+        Dim objBLLHospital As New Cylaza.Mediware.CAS.Domain.HospitalBLL
         Dim dtHospital As New DataTable
         Try
-            dtHospital = objSysControl.GetMultiHospital(Session("UserCode"))
+            dtHospital = objBLLHospital.GetMultiHospital(Session("UserCode"))
             If dtHospital.Rows.Count > 0 Then
                 DdlHospital.DataSource = dtHospital
                 DdlHospital.DataTextField = "MHC_DESC"
@@ -559,7 +559,7 @@ Public Class DocMedFavourites
         Dim clinic As String = ""
         Dim strUserCode As String = ""
         Dim chk As Boolean = False
-        Dim dataSet As New Dictionary(Of String, String)
+        Dim counts As New Dictionary(Of String, String)
         Try
             If Not String.IsNullOrEmpty(paramData("fromdate").Trim) Then
                 objGenFun.ConvertToDate(paramData("fromdate").Trim, fromdate)
@@ -573,16 +573,15 @@ Public Class DocMedFavourites
 
             dt = objBLLMed.GetBilledMedFavList(fromdate, todate, strUserCode, chk, clinic)
             If dt.Rows.Count > 0 Then
-                dataSet.Add("BILLEDCOUNT", dt.Rows(0)("BILLEDCOUNT").ToString)
-                dataSet.Add("OPCOUNT", dt.Rows(0)("OPCOUNT").ToString)
-                dataSet.Add("IPCOUNT", dt.Rows(0)("IPCOUNT").ToString)
-                dataSet.Add("TotalCount", dt.Rows(0)("TotalCount").ToString)
+                counts.Add("BILLEDCOUNT", dt.Rows(0)("BILLEDCOUNT").ToString)
+                counts.Add("OPCOUNT", dt.Rows(0)("OPCOUNT").ToString)
+                counts.Add("IPCOUNT", dt.Rows(0)("IPCOUNT").ToString)
+                counts.Add("TotalCount", dt.Rows(0)("TotalCount").ToString)
             End If
-            Return dataSet
+            Return counts
         Catch ex As Exception
             objGenFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex)
-            dataSet = Nothing
-            Return dataSet
+            Return Nothing
         End Try
     End Function
 End Class
